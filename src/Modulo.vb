@@ -215,7 +215,8 @@ Module Modulo
     Public Sub GOFOLDER()
         ' Does nothing if the folder text does not name an existing folder.
         If Directory.Exists(Home.TxtPathDownloads.Text) Then
-            Process.Start("explorer.exe", Home.TxtPathDownloads.Text)
+            ' Without its closing "\", which Mono's argument parser reads as an escape.
+            Process.Start("explorer.exe", Home.TxtPathDownloads.Text.TrimEnd("\"c))
         End If
     End Sub
 

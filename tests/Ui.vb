@@ -56,7 +56,7 @@ Friend Module Ui
     Function Answer(result As DialogResult) As String
         Dim text As String = Nothing
         Assert.True(WaitFor(Function()
-                                For Each f As Form In Application.OpenForms
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse()
                                     If f.Modal Then
                                         Dim field As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                         text = If(field Is Nothing, f.Text, CStr(field.GetValue(f)))
@@ -71,17 +71,19 @@ Friend Module Ui
 
     ''' <summary>
     ''' Closes the open Home, which writes its files, then writes config.ini and dlog.ini when they
-    ''' are given and shows the default instance again, which runs Home_Load.
+    ''' are given and shows the default instance again, which runs Home_Load; waits for it unless
+    ''' Home_Load is to show a box.
     ''' </summary>
-    Sub StartHome(Optional config As String = Nothing, Optional dlog As String = "")
+    Sub StartHome(Optional config As String = Nothing, Optional dlog As String = "", Optional wait As Boolean = True)
         Run(Sub()
                 Home.Close()
                 If config IsNot Nothing Then
                     File.WriteAllText(Path.Combine(Application.StartupPath, "config.ini"), config)
                     File.WriteAllText(Path.Combine(Application.StartupPath, "dlog.ini"), dlog)
                 End If
-                Home.Show()
             End Sub)
+        Post(Sub() Home.Show())
+        If wait Then Assert.True(WaitFor(Function() Home.Visible))
     End Sub
 
     ''' <summary>Raises a control's Click as the user's click does, whatever view is shown.</summary>
