@@ -1,7 +1,7 @@
 ' The jobs that read the web, run against the stand-in sites of stubs/: every site branch of the
 ' download, the five slots and the queue, a live cancel, the update checks and the folder button.
 Public Class SiteTests
-    Private Shared ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "mbd-dl-" & Guid.NewGuid().ToString("N")) & "\"
+    Private ReadOnly folder As String = Path.Combine(Path.GetTempPath(), "mbd-dl-" & Guid.NewGuid().ToString("N")) & "\"
 
     Shared Sub New()
         Sites.Start({"reader-html|Reader Html|4", "reader-plain|Reader Plain|5", "fox-tale|Fox Tale|4", "sub-story|Sub Story|3",
@@ -9,6 +9,9 @@ Public Class SiteTests
                      "bat-wing|Bat Wing|4", "bat-cave|Bat Cave|3", "fak-story|Fak Story|3", "perv-den|Perv Den|4",
                      "online-tale|Online Tale|3", "love-tale|Love Tale|4", "read-tale|Read Tale|3", "douj-tale|Douj Tale|12"})
         Sites.Start(Enumerable.Range(0, 7).Select(Function(n) String.Format("slow{0}|Slow {0}|4|400", n)))
+    End Sub
+
+    Sub New()
         Directory.CreateDirectory(folder)
     End Sub
 
@@ -110,7 +113,8 @@ Public Class SiteTests
     Sub UpdateCheckAtStartShowsTheVersionOnlyWhenTheServedNumberIsAbove4()
         Sites.SetVersion("1.0.9", 5)
         Ui.StartHome(folder & ",#@,0,#@,True", wait:=False)
-        Assert.Equal(vettlang(6) & " 1.0.9", Ui.Answer(DialogResult.OK))
+        Dim message As String = Ui.Answer(DialogResult.OK)
+        Assert.Equal(vettlang(6) & " 1.0.9", message)
         Sites.SetVersion("1.0.6", 4)
         Ui.StartHome(wait:=False)
         Assert.False(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal), 3))
@@ -124,7 +128,8 @@ Public Class SiteTests
         Assert.True(Ui.WaitFor(Function() MangaBoxDownloader.My.MyProject.Forms.about.Visible))
         Ui.Run(Sub() Assert.Equal(2, MangaBoxDownloader.My.MyProject.Forms.about.ListThanksto.Items.Count))
         Ui.Post(Sub() Ui.Click(Function() MangaBoxDownloader.My.MyProject.Forms.about.CmdChkVer))
-        Assert.Equal(vettlang(6) & " 2.1.0", Ui.Answer(DialogResult.OK))
+        Dim message As String = Ui.Answer(DialogResult.OK)
+        Assert.Equal(vettlang(6) & " 2.1.0", message)
         Ui.Answer(DialogResult.Cancel)
     End Sub
 

@@ -28,7 +28,10 @@ Friend Module Ui
             loopThread.Start()
             ready.WaitOne()
         End If
-        Return CType(invoker.Invoke(f), T)
+        If Not invoker.InvokeRequired Then Return f()
+        Dim pending As IAsyncResult = invoker.BeginInvoke(f)
+        Assert.True(pending.AsyncWaitHandle.WaitOne(60000), "the forms' thread is held, by a box?")
+        Return CType(invoker.EndInvoke(pending), T)
     End Function
 
     Sub Run(a As Action)
