@@ -1221,9 +1221,9 @@ EXIT_LOOPER:
         '# Costruzione parallelo processo di download
         TITLEFIX(Mtitle) 'fix by idiots human virus characters
         GODOWNLOADER(Mtitle, maxpagine, URL)
-        Home.CmdDownload.Enabled = True 'quindi non ce niente altro da aggiungere
 
 MAIN_EXITER:
+        Home.CmdDownload.Enabled = True 'quindi non ce niente altro da aggiungere
     End Sub
 
     Public Sub CHKNewUPDATES()

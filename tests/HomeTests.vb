@@ -194,4 +194,14 @@ Public Class HomeTests
                    Assert.Equal("http://www.mangareader.net/waiting/2", Home.Quequecontrol1.ListQueue.Items(0).Text)
                End Sub)
     End Sub
+
+    <Fact>
+    Sub UnsupportedSiteShowsItsMessageAndEnablesDownloadAgain()
+        Ui.StartHome(folder & ",#@,0,#@,False")
+        Ui.Run(Sub() Home.TxtURL.Text = "http://example.org/chapter/1")
+        Ui.Post(Sub() Ui.Click(Function() Home.CmdDownload))
+        Dim message As String = Ui.Answer(DialogResult.OK)
+        Assert.Equal(vettlang(3), message)
+        Assert.True(Ui.WaitFor(Function() Home.CmdDownload.Enabled, 5))
+    End Sub
 End Class
