@@ -15,6 +15,10 @@ Public Class HomeTests
                    Assert.Equal("En espera", Home.ProgressControl1.Lblstatus_4.Text)
                    Assert.True(vettwebstat.All(Function(free) free))
                    Assert.Equal(Color.Khaki, Home.CmdTabDing.BackColor)
+                   Dim app As Object = MangaBoxDownloader.My.MyProject.Application
+                   Dim hidden As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                   app.GetType().GetMethod("OnCreateMainForm", hidden).Invoke(app, Nothing)
+                   Assert.Same(Home, app.GetType().GetProperty("MainForm", hidden).GetValue(app))
                End Sub)
     End Sub
 

@@ -106,7 +106,10 @@ Public Class SiteTests
         Assert.True(Ui.WaitFor(Function() Home.ProgressControl1.Lblstatus_0.Text = vettlang(1)), "queued address not completed")
         Ui.Run(Sub() Assert.Equal("Reader Html - chapter 9", Home.ProgressControl1.LblID_0.Text))
         Assert.Equal({"Reader Html - chapter 9"}, Completed())
-        Assert.InRange(Directory.GetFiles(folder.TrimEnd("\"c) & "/Slow 6 - chapter 2").Length, 1, 3)
+        Dim cancelled As String = folder.TrimEnd("\"c) & "/Slow 6 - chapter 2/"
+        Assert.Contains("page 1", File.ReadAllText(cancelled & "1.jpg"))
+        Assert.False(File.Exists(cancelled & "2.jpg") AndAlso File.ReadAllText(cancelled & "2.jpg").Contains("page 2"), "page 2 went on")
+        Assert.False(File.Exists(cancelled & "3.jpg"))
     End Sub
 
     <Fact>
