@@ -7,8 +7,8 @@ Public Class SiteTests
         Sites.Start({"reader-html|Reader Html|4", "reader-plain|Reader Plain|5", "fox-tale|Fox Tale|4", "sub-story|Sub Story|3",
                      "here-now|Here Now|5", "eden-garden|Eden Garden|4", "four-winds|Four Winds|3", "head-start|Head Start|11",
                      "bat-wing|Bat Wing|4", "bat-cave|Bat Cave|3", "fak-story|Fak Story|3", "perv-den|Perv Den|4",
-                     "online-tale|Online Tale|3", "love-tale|Love Tale|4", "read-tale|Read Tale|3", "douj-tale|Douj Tale|12"})
-        Sites.Start(Enumerable.Range(0, 7).Select(Function(n) String.Format("slow{0}|Slow {0}|4|400", n)))
+                     "online-tale|Online Tale|3", "love-tale|Love Tale|4", "read-tale|Read Tale|3", "douj-tale|Douj Tale|12"}.Concat(
+                     Enumerable.Range(0, 7).Select(Function(n) String.Format("slow{0}|Slow {0}|4|400", n))))
     End Sub
 
     Sub New()

@@ -1,4 +1,4 @@
-' Starts the stand-in sites of stubs/ once for the test run, on the tests' own chapters, points
+' Starts the stand-in sites of stubs/ for the test run, on the tests' own chapters, points
 ' the program at them as its proxy and puts stubs/ on PATH for explorer.exe.
 Imports System.Net.Sockets
 
@@ -12,33 +12,31 @@ Friend Module Sites
 
     ''' <summary>Starts the server with one chapter a line: slug|title|pages|delay in ms.</summary>
     Sub Start(chapters As IEnumerable(Of String))
-        If server Is Nothing Then
-            Dim root As String = AppDomain.CurrentDomain.BaseDirectory
-            Do Until File.Exists(Path.Combine(root, "stubs", "sites.py"))
-                root = Path.GetDirectoryName(root.TrimEnd("/"c))
-            Loop
-            Dim stubs As String = Path.Combine(root, "stubs")
-            Directory.CreateDirectory(Data)
-            SetVersion("1.0.9", 5)
-            Dim probe As New TcpListener(Net.IPAddress.Loopback, 0)
-            probe.Start()
-            Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
-            probe.Stop()
-            server = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}/sites.py"" {1} ""{2}""", stubs, port, Data)) With {.UseShellExecute = False, .RedirectStandardError = True})
-            server.BeginErrorReadLine()
-            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() server.Kill()
-            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
-            Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
-            Ui.WaitFor(Function()
-                           Try
-                               Using client As New TcpClient("127.0.0.1", port)
-                                   Return True
-                               End Using
-                           Catch ex As SocketException
-                               Return False
-                           End Try
-                       End Function)
-        End If
-        File.AppendAllLines(Path.Combine(Data, "chapters.txt"), chapters)
+        Dim root As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(root, "stubs", "sites.py"))
+            root = Path.GetDirectoryName(root.TrimEnd("/"c))
+        Loop
+        Dim stubs As String = Path.Combine(root, "stubs")
+        Directory.CreateDirectory(Data)
+        SetVersion("1.0.9", 5)
+        Dim probe As New TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        server = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}/sites.py"" {1} ""{2}""", stubs, port, Data)) With {.UseShellExecute = False, .RedirectStandardError = True})
+        server.BeginErrorReadLine()
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() server.Kill()
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Ui.WaitFor(Function()
+                       Try
+                           Using client As New TcpClient("127.0.0.1", port)
+                               Return True
+                           End Using
+                       Catch ex As SocketException
+                           Return False
+                       End Try
+                   End Function)
+        File.WriteAllLines(Path.Combine(Data, "chapters.txt"), chapters)
     End Sub
 End Module
