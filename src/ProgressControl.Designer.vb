@@ -274,7 +274,7 @@ Partial Class ProgressControl
         'ProgressControl
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.Controls.Add(Me.Lblfilename)
         Me.Controls.Add(Me.LblProgress)
         Me.Controls.Add(Me.Lbls)

@@ -67,7 +67,7 @@ Partial Class controldcompleted
         'controldcompleted
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.Controls.Add(Me.CmdClear_search)
         Me.Controls.Add(Me.ListDX)
         Me.Name = "controldcompleted"

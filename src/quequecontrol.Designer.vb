@@ -97,7 +97,7 @@ Partial Class quequecontrol
         'quequecontrol
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Inherit
         Me.Controls.Add(Me.ListQueue)
         Me.Controls.Add(Me.CmdViewURL)
         Me.Controls.Add(Me.CmdUpList)

@@ -109,6 +109,7 @@ Public Class HomeTests
                                                  End Function
         Ui.Click(Function() Home.CmdMnDownload)
         Ui.Click(Function() Home.CmdTabQ)
+        Assert.True(Ui.Run(Function() {"CmdUpList", "CmdDownList", "CmdCancelQ", "CmdViewURL"}.All(Function(name) Ui.Reachable(Home.Quequecontrol1.Controls(name)))))
         Ui.Run(Sub() Home.Quequecontrol1.ListQueue.Items.AddRange({New ListViewItem("a"), New ListViewItem("b"), New ListViewItem("c")}))
         Ui.Run(Function() focus(1))
         Ui.Click(Function() Home.Quequecontrol1.CmdUpList)
@@ -129,6 +130,9 @@ Public Class HomeTests
     <Fact>
     Sub ClearEmptiesTheCompletedList()
         Ui.StartHome(folder & ",#@,0,#@,False", "01/02/2026 10:00:00,#@,Alpha" & vbLf)
+        Ui.Click(Function() Home.CmdMnDownload)
+        Ui.Click(Function() Home.CmdTabD)
+        Assert.True(Ui.Run(Function() Ui.Reachable(Home.Controldcompleted1.CmdClear_search)))
         Ui.Click(Function() Home.Controldcompleted1.CmdClear_search)
         Assert.Equal(0, Ui.Run(Function() Home.Controldcompleted1.ListDX.Items.Count))
     End Sub
@@ -164,6 +168,8 @@ Public Class HomeTests
                    Home.ProgressControl1.Lblstatus_3.Text = vettlang(0)
                    Home.ProgressControl1.Cmdcanceldown_3.Enabled = True
                End Sub)
+        Ui.Click(Function() Home.CmdMnDownload)
+        Assert.True(Ui.Run(Function() Enumerable.Range(0, 5).All(Function(n) Ui.Reachable(Home.ProgressControl1.Controls("Cmdcanceldown_" & n)))))
         Ui.Click(Function() Home.ProgressControl1.Cmdcanceldown_3)
         Ui.Run(Sub()
                    Assert.Equal(vettlang(20), Home.ProgressControl1.Lblstatus_3.Text)

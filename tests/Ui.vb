@@ -89,6 +89,11 @@ Friend Module Ui
         If wait Then Assert.True(WaitFor(Function() Home.Visible))
     End Sub
 
+    ''' <summary>Whether a button lies wholly in its user control's client area, and that control in GBDownload's.</summary>
+    Function Reachable(button As Control) As Boolean
+        Return button.Parent.ClientRectangle.Contains(button.Bounds) AndAlso Home.GBDownload.ClientRectangle.Contains(button.Parent.Bounds)
+    End Function
+
     ''' <summary>Raises a control's Click as the user's click does, whatever view is shown.</summary>
     Sub Click(target As Func(Of Control))
         Run(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target(), {EventArgs.Empty}))
