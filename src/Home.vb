@@ -45,7 +45,7 @@ Public Class Home
         Loop
         SR.Close()
         SR = Nothing
-        Dim perc As Byte
+        Dim perc As Integer
         perc = CHT.IndexOf(",#@,")
         TxtPathDownloads.Text = CHT.Substring(0, perc)
         CHT = CHT.Remove(0, perc + 4)

@@ -58,20 +58,27 @@ Module Modulo
         CHIEDI.Timeout = 30000
         CHIEDI.UserAgent = "UserAgent"
         RESPONSE = CHIEDI.GetResponse()
-        DONT_USE = RESPONSE.Headers.ToString
-        RESPONSE_STREAM = RESPONSE.GetResponseStream
-        LETTORE = New System.IO.StreamReader(RESPONSE_STREAM, System.Text.Encoding.UTF8)
-        GET_PAGINA = LETTORE.ReadToEnd()
-        RESPONSE_STREAM.Close()
-        CHIEDI.GetResponse.Close()
-        RESPONSE.Close()
+        Try
+            DONT_USE = RESPONSE.Headers.ToString
+            RESPONSE_STREAM = RESPONSE.GetResponseStream
+            LETTORE = New System.IO.StreamReader(RESPONSE_STREAM, System.Text.Encoding.UTF8)
+            GET_PAGINA = LETTORE.ReadToEnd()
+            RESPONSE_STREAM.Close()
+            CHIEDI.GetResponse.Close()
+        Finally
+            RESPONSE.Close()
+        End Try
         CHIEDI = Nothing
         RiceviPagina = GET_PAGINA
     End Function
 
     Private Sub W_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles W.DownloadFileCompleted
         ' A status label holding vettlang(20) stops the chain: no further page is started and the
-        ' queue moves on.
+        ' queue moves on. A page that failed sets it too, and frees the slot.
+        If e.Error IsNot Nothing And Home.ProgressControl1.Lblstatus_0.Text <> vettlang(20) Then
+            Home.ProgressControl1.Lblstatus_0.Text = vettlang(20)
+            vettwebstat(0) = True
+        End If
         If Home.ProgressControl1.Lblstatus_0.Text <> vettlang(20) Then
             ' Each slot has only one page in flight. The next page starts here, from the
             ' completion of the previous one, because a WebClient refuses a second
@@ -108,6 +115,10 @@ Module Modulo
     End Sub
 
     Private Sub W1_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles W1.DownloadFileCompleted
+        If e.Error IsNot Nothing And Home.ProgressControl1.Lblstatus_1.Text <> vettlang(20) Then
+            Home.ProgressControl1.Lblstatus_1.Text = vettlang(20)
+            vettwebstat(1) = True
+        End If
         If Home.ProgressControl1.Lblstatus_1.Text <> vettlang(20) Then
             If vettppage(1) < vettnpage(1) Then
                 vettppage(1) = vettppage(1) + 1
@@ -135,6 +146,10 @@ Module Modulo
     End Sub
 
     Private Sub W2_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles W2.DownloadFileCompleted
+        If e.Error IsNot Nothing And Home.ProgressControl1.Lblstatus_2.Text <> vettlang(20) Then
+            Home.ProgressControl1.Lblstatus_2.Text = vettlang(20)
+            vettwebstat(2) = True
+        End If
         If Home.ProgressControl1.Lblstatus_2.Text <> vettlang(20) Then
             If vettppage(2) < vettnpage(2) Then
                 vettppage(2) = vettppage(2) + 1
@@ -162,6 +177,10 @@ Module Modulo
     End Sub
 
     Private Sub W3_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles W3.DownloadFileCompleted
+        If e.Error IsNot Nothing And Home.ProgressControl1.Lblstatus_3.Text <> vettlang(20) Then
+            Home.ProgressControl1.Lblstatus_3.Text = vettlang(20)
+            vettwebstat(3) = True
+        End If
         If Home.ProgressControl1.Lblstatus_3.Text <> vettlang(20) Then
             If vettppage(3) < vettnpage(3) Then
                 vettppage(3) = vettppage(3) + 1
@@ -189,6 +208,10 @@ Module Modulo
     End Sub
 
     Private Sub W4_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles W4.DownloadFileCompleted
+        If e.Error IsNot Nothing And Home.ProgressControl1.Lblstatus_4.Text <> vettlang(20) Then
+            Home.ProgressControl1.Lblstatus_4.Text = vettlang(20)
+            vettwebstat(4) = True
+        End If
         If Home.ProgressControl1.Lblstatus_4.Text <> vettlang(20) Then
             If vettppage(4) < vettnpage(4) Then
                 vettppage(4) = vettppage(4) + 1
@@ -488,6 +511,8 @@ Module Modulo
     Public Sub EXTRACTDOWNLOAD(ByVal URL As String)
         'CURSORE TEMP DI LAVORO
         Home.CmdDownload.Enabled = False 'disabilita il bottone download dal cursore
+        ' A page that can't be read or scraped shows its error below, and the button comes back.
+        Try
         'INFO TECNICHE DECLARATION VARIABILI
         Dim LASTPAGE As String = ""
         Dim StringHTML As String
@@ -1221,6 +1246,9 @@ EXIT_LOOPER:
         '# Costruzione parallelo processo di download
         TITLEFIX(Mtitle) 'fix by idiots human virus characters
         GODOWNLOADER(Mtitle, maxpagine, URL)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+        End Try
 
 MAIN_EXITER:
         Home.CmdDownload.Enabled = True 'quindi non ce niente altro da aggiungere
@@ -1233,7 +1261,12 @@ MAIN_EXITER:
         Dim versione As Byte = 4 'va messo nel plugin programmato
 
         Dim flitto As Integer
-        SN = RiceviPagina("http://updates.example/mangaboxdownloader/checkforupdates.html")
+        Try
+            SN = RiceviPagina("http://updates.example/mangaboxdownloader/checkforupdates.html")
+        Catch ex As WebException
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         ' The text after the first ':' up to '<' is the version shown to the user; a number
         ' further on is compared to versione. Only a larger number shows vettlang(6).
         flitto = SN.IndexOf(":") + 1

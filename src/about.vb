@@ -18,14 +18,17 @@ Public Class about
         wrDATI.Timeout = 30000
         wrDATI.UserAgent = "UserAgent"
         ResponseStream = wrDATI.GetResponse
-        strHeaders = ResponseStream.Headers.ToString
-        stRisposta = ResponseStream.GetResponseStream
-        ' Page text is always decoded as UTF-8, whatever charset the server declares.
-        strRisposta = New StreamReader(stRisposta, System.Text.Encoding.UTF8)
-        Pag = strRisposta.ReadToEnd()
-        stRisposta.Close()
-        wrDATI.GetResponse.Close()
-        ResponseStream.Close()
+        Try
+            strHeaders = ResponseStream.Headers.ToString
+            stRisposta = ResponseStream.GetResponseStream
+            ' Page text is always decoded as UTF-8, whatever charset the server declares.
+            strRisposta = New StreamReader(stRisposta, System.Text.Encoding.UTF8)
+            Pag = strRisposta.ReadToEnd()
+            stRisposta.Close()
+            wrDATI.GetResponse.Close()
+        Finally
+            ResponseStream.Close()
+        End Try
         wrDATI = Nothing
         Return Pag
     End Function
@@ -38,7 +41,12 @@ Public Class about
     ''' </summary>
     Private Sub CmdChkVer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdChkVer.Click
         Dim Version As String
-        Version = RiceviPagina("http://sunboxsoftware.altervista.org/mangaboxdownloader/checkforupdates.html")
+        Try
+            Version = RiceviPagina("http://sunboxsoftware.altervista.org/mangaboxdownloader/checkforupdates.html")
+        Catch ex As WebException
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         Dim intLocation As Integer
         ' Keeps the text between the first ':' and the next '<'. For example, "Version: 1.0.7<br>"
         ' gives " 1.0.7". With no ':', IndexOf gives -1, so nothing is cut from the front.

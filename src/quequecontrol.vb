@@ -17,8 +17,8 @@ Public Class quequecontrol
     Private Sub CmdUpList_Click(sender As Object, e As EventArgs) Handles CmdUpList.Click
         Dim X As Integer
         Dim aux1 As String
-        ' Room for 100 entries, indexes 0 to 99.
-        Dim DatTemp(99) As String
+        ' Room for every entry of the queue.
+        Dim DatTemp(ListQueue.Items.Count - 1) As String
         If ListQueue.FocusedItem Is Nothing Then Exit Sub
         Dim ItemActual As Integer = ListQueue.FocusedItem.Index
 
@@ -47,7 +47,7 @@ Public Class quequecontrol
     Private Sub CmdDownList_Click(sender As Object, e As EventArgs) Handles CmdDownList.Click
         Dim X As Integer
         Dim aux1 As String
-        Dim DatTemp(99) As String
+        Dim DatTemp(ListQueue.Items.Count - 1) As String
         If ListQueue.FocusedItem Is Nothing Then Exit Sub
         Dim ItemActual As Integer = ListQueue.FocusedItem.Index
 

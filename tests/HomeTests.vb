@@ -4,13 +4,13 @@ Public Class HomeTests
 
     <Fact>
     Sub StartReadsConfigLanguageAndCompletedList()
-        Ui.StartHome(folder & ",#@,1,#@,False", "01/02/2026 10:00:00,#@,Alpha" & vbLf & "03/04/2026 11:00:00,#@,Beta" & vbLf)
+        Ui.StartHome(folder & ",#@,1,#@,False", "01/02/2026 10:00:00,#@,Alpha" & vbLf & "03/04/2026 11:00:00,#@,Beta" & vbLf & New String("x"c, 300) & ",#@,Long" & vbLf)
         Ui.Run(Sub()
                    Assert.Equal(folder, Home.TxtPathDownloads.Text)
                    Assert.Equal(1, Home.CmbLang.SelectedIndex)
                    Assert.Equal("Opciones", Home.CmdOptions.Text)
                    Assert.False(Home.ChkUpdt.Checked)
-                   Assert.Equal(2, Home.Controldcompleted1.ListDX.Items.Count)
+                   Assert.Equal(3, Home.Controldcompleted1.ListDX.Items.Count)
                    Assert.Equal("Beta", Home.Controldcompleted1.ListDX.Items(1).SubItems(1).Text)
                    Assert.Equal("En espera", Home.ProgressControl1.Lblstatus_4.Text)
                    Assert.True(vettwebstat.All(Function(free) free))
@@ -125,6 +125,14 @@ Public Class HomeTests
         Ui.Run(Function() focus(0))
         Ui.Click(Function() Home.Quequecontrol1.CmdCancelQ)
         Assert.Equal("c a", Ui.Run(queue))
+        ' A queue longer than 100 addresses moves its last ones too.
+        Ui.Run(Sub() Home.Quequecontrol1.ListQueue.Items.AddRange(Enumerable.Range(0, 100).Select(Function(n) New ListViewItem(CStr(n))).ToArray()))
+        Ui.Run(Function() focus(101))
+        Ui.Click(Function() Home.Quequecontrol1.CmdUpList)
+        Assert.EndsWith("97 99 98", Ui.Run(queue))
+        Ui.Run(Function() focus(100))
+        Ui.Click(Function() Home.Quequecontrol1.CmdDownList)
+        Assert.EndsWith("97 98 99", Ui.Run(queue))
     End Sub
 
     <Fact>

@@ -59,7 +59,7 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Sub DownloadAsksBeforeUsingAnExistingChapterFolderAndNeedsTheDownloadFolder()
+    Sub DownloadAsksBeforeUsingAnExistingChapterFolderNeedsTheDownloadFolderAndStopsOnErrors()
         Ui.StartHome("/nowhere/at/all\,#@,0,#@,False")
         Ui.Run(Sub() Home.TxtURL.Text = "http://www.mangareader.net/reader-plain/8")
         Ui.Post(Sub() Ui.Click(Function() Home.CmdDownload))
@@ -74,6 +74,19 @@ Public Class SiteTests
         Ui.Post(Sub() Ui.Click(Function() Home.CmdDownload))
         Assert.Equal(vettlang(4), Ui.Answer(DialogResult.Yes))
         Assert.True(Ui.WaitFor(Function() Home.ProgressControl1.Lblstatus_0.Text = vettlang(1)))
+        ' A chapter that the site doesn't have shows the site's error and frees the button.
+        Ui.Run(Sub() Home.TxtURL.Text = "http://www.mangareader.net/no-such-chapter/1")
+        Ui.Post(Sub() Ui.Click(Function() Home.CmdDownload))
+        Assert.Contains("404", Ui.Answer(DialogResult.OK))
+        Assert.True(Ui.WaitFor(Function() Home.CmdDownload.Enabled))
+        ' A page that can't be saved stops the chapter, which is not logged as completed.
+        Directory.CreateDirectory(folder & "Sub Story\2.jpg")
+        Ui.Run(Sub() Home.TxtURL.Text = "http://submanga.com/c/sub-story")
+        Ui.Post(Sub() Ui.Click(Function() Home.CmdDownload))
+        Ui.Answer(DialogResult.Yes)
+        Assert.True(Ui.WaitFor(Function() Home.ProgressControl1.Lblstatus_0.Text = vettlang(20), 10))
+        Ui.Run(Sub() Assert.True(vettwebstat(0)))
+        Assert.Equal({"Fox Tale"}, Completed())
     End Sub
 
     <Fact>
@@ -121,6 +134,11 @@ Public Class SiteTests
         Sites.SetVersion("1.0.6", 4)
         Ui.StartHome(wait:=False)
         Assert.False(Ui.WaitFor(Function() Application.OpenForms.Cast(Of Form).Any(Function(f) f.Modal), 3))
+        ' A third field makes the update page answer 404: the window still opens.
+        Sites.SetVersion("1.0,6", 4)
+        Ui.StartHome(wait:=False)
+        Assert.Contains("404", Ui.Answer(DialogResult.OK))
+        Assert.True(Ui.WaitFor(Function() Home.Visible))
     End Sub
 
     <Fact>
@@ -133,6 +151,9 @@ Public Class SiteTests
         Ui.Post(Sub() Ui.Click(Function() MangaBoxDownloader.My.MyProject.Forms.about.CmdChkVer))
         Dim message As String = Ui.Answer(DialogResult.OK)
         Assert.Equal(vettlang(6) & " 2.1.0", message)
+        Sites.SetVersion("2.1,0", 7)
+        Ui.Post(Sub() Ui.Click(Function() MangaBoxDownloader.My.MyProject.Forms.about.CmdChkVer))
+        Assert.Contains("404", Ui.Answer(DialogResult.OK))
         Ui.Answer(DialogResult.Cancel)
     End Sub
 
