@@ -20,7 +20,7 @@ Public Class Home
         ' second column joined by ",#@,".
         Dim SW1 As New System.IO.StreamWriter(Pathc, False)
         For ind As Integer = 0 To Controldcompleted1.ListDX.Items.Count - 1 Step 1
-            CHTW = Controldcompleted1.ListDX.Items(ind).Text.ToString & ",#@," & Controldcompleted1.ListDX.Items(ind).SubItems(1).Text.ToString
+            CHTW = Controldcompleted1.ListDX.Items(ind).Text & ",#@," & Controldcompleted1.ListDX.Items(ind).SubItems(1).Text
             SW1.WriteLine(CHTW)
         Next
         SW1.Flush()
@@ -118,7 +118,7 @@ Public Class Home
             Else
                 Exit Sub
             End If
-            Dim LINK As String = TxtURL.Text.ToString
+            Dim LINK As String = TxtURL.Text
             TxtLastURL.Text = LINK
             ' When every slot flag is False, the link goes to the queue list. Otherwise it starts
             ' at once.

@@ -47,7 +47,6 @@ Module Modulo
 
     Private Function RiceviPagina(ByVal INDIRIZZO As String) As String
         Dim GET_PAGINA As String = ""
-        Dim DONT_USE As String = ""
         Dim RESPONSE As System.Net.WebResponse = Nothing
         Dim RESPONSE_STREAM As System.IO.Stream = Nothing
         Dim LETTORE As System.IO.StreamReader
@@ -59,7 +58,6 @@ Module Modulo
         CHIEDI.UserAgent = "UserAgent"
         RESPONSE = CHIEDI.GetResponse()
         Try
-            DONT_USE = RESPONSE.Headers.ToString
             RESPONSE_STREAM = RESPONSE.GetResponseStream
             LETTORE = New System.IO.StreamReader(RESPONSE_STREAM, System.Text.Encoding.UTF8)
             GET_PAGINA = LETTORE.ReadToEnd()
@@ -245,11 +243,9 @@ Module Modulo
 
     Public Sub CHOOSEROAD(ByVal Mtitle As String, ByVal maxpage As Integer, ByVal URL As String)
         '# INIZIALIZZAZIONE PER IL DOWNLOAD DEI CAPITOLI PARALLELAMENTE
-        Dim sceglistrada As Boolean = True
-        Select Case sceglistrada
-            ' Select Case True pattern: sceglistrada is True, so the first Case whose test is True
-            ' wins. Slots are taken lowest index first, and a slot is free only while its
-            ' vettwebstat flag is True.
+        Select Case True
+            ' The first Case whose test is True wins. Slots are taken lowest index first, and a slot
+            ' is free only while its vettwebstat flag is True.
             Case vettwebstat(0) = True
                 vettwebstat(0) = False
                 ' Pages are 1-based; index 0 of the address arrays is never read. maxpage must be
@@ -347,7 +343,7 @@ Module Modulo
     Public Sub SMISTAMENTOCODA()
         ' The queue is first-in first-out, with item 0 the oldest. It is removed before
         ' EXTRACTDOWNLOAD runs, so it leaves the queue even if scraping throws.
-        Dim URL As String = Home.Quequecontrol1.ListQueue.Items.Item(0).Text.ToString
+        Dim URL As String = Home.Quequecontrol1.ListQueue.Items.Item(0).Text
         Home.Quequecontrol1.ListQueue.Items.RemoveAt(0)
         EXTRACTDOWNLOAD(URL)
     End Sub
@@ -877,14 +873,13 @@ Module Modulo
                 StringHTML = StringHTML.Remove(chk)
                 chk1 = StringHTML.LastIndexOf("/") + 1
                 maxpagine = LIMITAPAGINE(StringHTML.Substring(chk1))
-                Dim filler As Char = Convert.ToChar("0")
 
                 For i As Integer = 1 To maxpagine
                     LASTPAGE = CStr(i)
                     ' Numbers below 10 are padded to two digits. With a ".jpg" extension, page 7
                     ' gives folder & "07" & ".jpg"; page 12 gives "12".
                     If i < 10 Then
-                        vettUrls(i) = ignore & LASTPAGE.PadLeft(2, filler)
+                        vettUrls(i) = ignore & LASTPAGE.PadLeft(2, "0"c)
                     Else
                         vettUrls(i) = ignore & LASTPAGE
                     End If
@@ -1003,12 +998,11 @@ EXIT_LOOPER:
                 chk1 = StringHTML.IndexOf("</a>")
                 Mtitle = StringHTML.Substring(0, chk1)
 
-                Dim filler As Char = Convert.ToChar("0")
                 For i As Integer = 1 To maxpagine
                     LASTPAGE = CStr(i)
                     ' Page numbers are padded to three digits: page 7 becomes "007" before the
                     ' extension.
-                    vettUrls(i) = ignore & LASTPAGE.PadLeft(3, filler)
+                    vettUrls(i) = ignore & LASTPAGE.PadLeft(3, "0"c)
                     vettUrls(i) = vettUrls(i) & nomefile
                 Next
             Case URL.Contains("http://www.perveden.com") 'implementare caricamento 1 volta per ora solo reading layout
@@ -1218,10 +1212,9 @@ EXIT_LOOPER:
                 ' The title is the name of the image's parent folder, without its trailing '/'.
                 Mtitle = currenturl.Substring(chk1)
                 Mtitle = Mtitle.Remove(Mtitle.Length - 1)
-                Dim filler As Char = Convert.ToChar("0")
                 For i As Integer = 1 To maxpagine
                     LASTPAGE = CStr(i)
-                    vettUrls(i) = currenturl & LASTPAGE.PadLeft(ff, filler)
+                    vettUrls(i) = currenturl & LASTPAGE.PadLeft(ff, "0"c)
                     ' LETSDOWNLOAD strips "?action=resize" again when naming the saved file.
                     vettUrls(i) = vettUrls(i) & nomefile & "?action=resize"
                 Next

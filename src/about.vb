@@ -9,7 +9,6 @@ Public Class about
     Private Function RiceviPagina(ByVal INDIRIZZO As String) As String
         Dim wrDATI As HttpWebRequest
         Dim Pag As String = ""
-        Dim strHeaders As String = ""
         Dim stRisposta As Stream
         Dim strRisposta As StreamReader
         Dim ResponseStream As WebResponse = Nothing
@@ -19,7 +18,6 @@ Public Class about
         wrDATI.UserAgent = "UserAgent"
         ResponseStream = wrDATI.GetResponse
         Try
-            strHeaders = ResponseStream.Headers.ToString
             stRisposta = ResponseStream.GetResponseStream
             ' Page text is always decoded as UTF-8, whatever charset the server declares.
             strRisposta = New StreamReader(stRisposta, System.Text.Encoding.UTF8)

@@ -3,7 +3,7 @@ Public Class quequecontrol
     Private Sub CmdViewURL_Click(sender As Object, e As EventArgs) Handles CmdViewURL.Click
         If ListQueue.FocusedItem IsNot Nothing AndAlso ListQueue.FocusedItem.Index >= 0 Then
             Dim fila As Integer = ListQueue.FocusedItem.Index
-            Process.Start(ListQueue.Items(fila).Text.ToString)
+            Process.Start(ListQueue.Items(fila).Text)
         End If
     End Sub
 
@@ -25,7 +25,7 @@ Public Class quequecontrol
         ' Index 0 has nothing above it.
         If ItemActual > 0 Then
             For X = 0 To ListQueue.Items.Count - 1
-                DatTemp(X) = ListQueue.Items.Item(X).Text.ToString
+                DatTemp(X) = ListQueue.Items.Item(X).Text
             Next
             ' The rebuilt items carry only Text, so the focus is not kept.
             ListQueue.Items.Clear()
@@ -54,7 +54,7 @@ Public Class quequecontrol
         ' Keeps ItemActual + 1 in range: with 5 items, only indexes 0 to 3 can move down.
         If ItemActual <= ListQueue.Items.Count - 2 Then
             For X = 0 To ListQueue.Items.Count - 1
-                DatTemp(X) = ListQueue.Items.Item(X).Text.ToString
+                DatTemp(X) = ListQueue.Items.Item(X).Text
             Next
             ListQueue.Items.Clear()
 
