@@ -8,10 +8,10 @@ Public Class Home
         End If
         ' config.ini holds one line: folder, language index and update flag, separated by ",#@,".
         ' The Boolean becomes "True" or "False", which Home_Load matches exactly.
-        Dim DIR As String = TxtPathDownloads.Text & ",#@," & CmbLang.SelectedIndex & ",#@," & UPDT
+        Dim CONFIGLINE As String = TxtPathDownloads.Text & ",#@," & CmbLang.SelectedIndex & ",#@," & UPDT
         Dim Pathc As String = Application.StartupPath + "\config.ini"
         Dim SW As New System.IO.StreamWriter(Pathc, False)
-        SW.Write(DIR)
+        SW.Write(CONFIGLINE)
         SW.Flush()
         SW.Close()
         Dim CHTW As String
@@ -45,15 +45,15 @@ Public Class Home
         Loop
         SR.Close()
         SR = Nothing
-        Dim perc As Integer
-        perc = CHT.IndexOf(",#@,")
-        TxtPathDownloads.Text = CHT.Substring(0, perc)
-        CHT = CHT.Remove(0, perc + 4)
-        perc = CHT.IndexOf(",#@,")
+        Dim pos As Integer
+        pos = CHT.IndexOf(",#@,")
+        TxtPathDownloads.Text = CHT.Substring(0, pos)
+        CHT = CHT.Remove(0, pos + 4)
+        pos = CHT.IndexOf(",#@,")
         ' Setting SelectedIndex raises CmbLang_SelectedIndexChanged, which fills vettlang. So this
         ' must run before vettlang is read below.
-        CmbLang.SelectedIndex = CHT.Substring(0, perc)
-        CHT = CHT.Remove(0, perc + 4)
+        CmbLang.SelectedIndex = CHT.Substring(0, pos)
+        CHT = CHT.Remove(0, pos + 4)
         ProgressControl1.Lblstatus_0.Text = vettlang(2)
         ProgressControl1.Lblstatus_1.Text = vettlang(2)
         ProgressControl1.Lblstatus_2.Text = vettlang(2)
@@ -77,17 +77,17 @@ Public Class Home
         Controldcompleted1.Location = New Point(6, 21)
         ' The progress panel is the view shown at start, so its tab is marked.
         CmdTabDing.BackColor = Color.Khaki
-        Dim SW As New System.IO.StreamReader(Application.StartupPath + "\dlog.ini")
+        Dim SR1 As New System.IO.StreamReader(Application.StartupPath + "\dlog.ini")
         Dim NewRow As ListViewItem
-        Do Until SW.EndOfStream
-            CHT = SW.ReadLine()
-            perc = CHT.IndexOf(",#@,")
-            NewRow = Controldcompleted1.ListDX.Items.Add(CHT.Substring(0, perc))
-            CHT = CHT.Remove(0, perc + 4)
+        Do Until SR1.EndOfStream
+            CHT = SR1.ReadLine()
+            pos = CHT.IndexOf(",#@,")
+            NewRow = Controldcompleted1.ListDX.Items.Add(CHT.Substring(0, pos))
+            CHT = CHT.Remove(0, pos + 4)
             NewRow.SubItems.Add(CHT)
         Loop
-        SW.Close()
-        SW = Nothing
+        SR1.Close()
+        SR1 = Nothing
         TxtLastURL.Text = ""
         ProgressControl1.LblID_0.Text = ""
         ProgressControl1.LblID_1.Text = ""

@@ -425,16 +425,16 @@ Module Modulo
         ' The saved name is the page number plus the extension of the last URL segment, taken from
         ' its first '.'. Example: ".../abc.jpg" on page 7 saves "7.jpg". A segment with no '.'
         ' makes IndexOf return -1, and Remove throws.
-        Dim lastpos1 As Integer = matrixUrls_0(vettppage(0)).LastIndexOf("/") + 1
+        Dim lastpos As Integer = matrixUrls_0(vettppage(0)).LastIndexOf("/") + 1
         ' "?action=resize" is removed first so it does not end up in the extension.
         If matrixUrls_0(vettppage(0)).Contains("?action=resize") Then
-            nomefile = matrixUrls_0(vettppage(0)).Substring(lastpos1)
+            nomefile = matrixUrls_0(vettppage(0)).Substring(lastpos)
             nomefile = nomefile.Replace("?action=resize", "")
         Else
-            nomefile = matrixUrls_0(vettppage(0)).Substring(lastpos1)
+            nomefile = matrixUrls_0(vettppage(0)).Substring(lastpos)
         End If
-        lastpos1 = nomefile.IndexOf(".")
-        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos1))
+        lastpos = nomefile.IndexOf(".")
+        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos))
         ' TxtPathDownloads.Text is joined to the title without a separator, so it must end in '\'.
         ' GODOWNLOADER builds the chapter folder the same way.
         W.DownloadFileAsync(New Uri(matrixUrls_0(vettppage(0))), Home.TxtPathDownloads.Text & vettMtitle(0) & "\" & vettppage(0) & nomefile) 'max 60/70 caratteri URL
@@ -444,15 +444,15 @@ Module Modulo
         Home.ProgressControl1.lblpcent_1.Text = vettppage(1) & "/" & vettnpage(1)
         Home.ProgressControl1.ProgressBar_1.Value = vettppage(1)
         Dim nomefile As String
-        Dim lastpos2 As Integer = matrixUrls_1(vettppage(1)).LastIndexOf("/") + 1
+        Dim lastpos As Integer = matrixUrls_1(vettppage(1)).LastIndexOf("/") + 1
         If matrixUrls_1(vettppage(1)).Contains("?action=resize") Then
-            nomefile = matrixUrls_1(vettppage(1)).Substring(lastpos2)
+            nomefile = matrixUrls_1(vettppage(1)).Substring(lastpos)
             nomefile = nomefile.Replace("?action=resize", "")
         Else
-            nomefile = matrixUrls_1(vettppage(1)).Substring(lastpos2)
+            nomefile = matrixUrls_1(vettppage(1)).Substring(lastpos)
         End If
-        lastpos2 = nomefile.IndexOf(".")
-        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos2))
+        lastpos = nomefile.IndexOf(".")
+        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos))
         W1.DownloadFileAsync(New Uri(matrixUrls_1(vettppage(1))), Home.TxtPathDownloads.Text & vettMtitle(1) & "\" & vettppage(1) & nomefile) 'max 60/70 caratteri URL
     End Sub
 
@@ -460,15 +460,15 @@ Module Modulo
         Home.ProgressControl1.lblpcent_2.Text = vettppage(2) & "/" & vettnpage(2)
         Home.ProgressControl1.ProgressBar_2.Value = vettppage(2)
         Dim nomefile As String
-        Dim lastpos3 As Integer = matrixUrls_2(vettppage(2)).LastIndexOf("/") + 1
+        Dim lastpos As Integer = matrixUrls_2(vettppage(2)).LastIndexOf("/") + 1
         If matrixUrls_2(vettppage(2)).Contains("?action=resize") Then
-            nomefile = matrixUrls_2(vettppage(2)).Substring(lastpos3)
+            nomefile = matrixUrls_2(vettppage(2)).Substring(lastpos)
             nomefile = nomefile.Replace("?action=resize", "")
         Else
-            nomefile = matrixUrls_2(vettppage(2)).Substring(lastpos3)
+            nomefile = matrixUrls_2(vettppage(2)).Substring(lastpos)
         End If
-        lastpos3 = nomefile.IndexOf(".")
-        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos3))
+        lastpos = nomefile.IndexOf(".")
+        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos))
         W2.DownloadFileAsync(New Uri(matrixUrls_2(vettppage(2))), Home.TxtPathDownloads.Text & vettMtitle(2) & "\" & vettppage(2) & nomefile) 'max 60/70 caratteri URL
     End Sub
 
@@ -476,15 +476,15 @@ Module Modulo
         Home.ProgressControl1.lblpcent_3.Text = vettppage(3) & "/" & vettnpage(3)
         Home.ProgressControl1.ProgressBar_3.Value = vettppage(3)
         Dim nomefile As String
-        Dim lastpos4 As Integer = matrixUrls_3(vettppage(3)).LastIndexOf("/") + 1
+        Dim lastpos As Integer = matrixUrls_3(vettppage(3)).LastIndexOf("/") + 1
         If matrixUrls_3(vettppage(3)).Contains("?action=resize") Then
-            nomefile = matrixUrls_3(vettppage(3)).Substring(lastpos4)
+            nomefile = matrixUrls_3(vettppage(3)).Substring(lastpos)
             nomefile = nomefile.Replace("?action=resize", "")
         Else
-            nomefile = matrixUrls_3(vettppage(3)).Substring(lastpos4)
+            nomefile = matrixUrls_3(vettppage(3)).Substring(lastpos)
         End If
-        lastpos4 = nomefile.IndexOf(".")
-        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos4))
+        lastpos = nomefile.IndexOf(".")
+        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos))
         W3.DownloadFileAsync(New Uri(matrixUrls_3(vettppage(3))), Home.TxtPathDownloads.Text & vettMtitle(3) & "\" & vettppage(3) & nomefile) 'max 60/70 caratteri URL
     End Sub
 
@@ -492,15 +492,15 @@ Module Modulo
         Home.ProgressControl1.lblpcent_4.Text = vettppage(4) & "/" & vettnpage(4)
         Home.ProgressControl1.ProgressBar_4.Value = vettppage(4)
         Dim nomefile As String
-        Dim lastpos5 As Integer = matrixUrls_4(vettppage(4)).LastIndexOf("/") + 1
+        Dim lastpos As Integer = matrixUrls_4(vettppage(4)).LastIndexOf("/") + 1
         If matrixUrls_4(vettppage(4)).Contains("?action=resize") Then
-            nomefile = matrixUrls_4(vettppage(4)).Substring(lastpos5)
+            nomefile = matrixUrls_4(vettppage(4)).Substring(lastpos)
             nomefile = nomefile.Replace("?action=resize", "")
         Else
-            nomefile = matrixUrls_4(vettppage(4)).Substring(lastpos5)
+            nomefile = matrixUrls_4(vettppage(4)).Substring(lastpos)
         End If
-        lastpos5 = nomefile.IndexOf(".")
-        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos5))
+        lastpos = nomefile.IndexOf(".")
+        nomefile = NOMEVALIDO(nomefile.Remove(0, lastpos))
         W4.DownloadFileAsync(New Uri(matrixUrls_4(vettppage(4))), Home.TxtPathDownloads.Text & vettMtitle(4) & "\" & vettppage(4) & nomefile) 'max 60/70 caratteri URL
     End Sub
 
@@ -1253,7 +1253,7 @@ MAIN_EXITER:
         Dim realversion As String
         Dim versione As Byte = 4 'va messo nel plugin programmato
 
-        Dim flitto As Integer
+        Dim pos As Integer
         Try
             SN = RiceviPagina("http://updates.example/mangaboxdownloader/checkforupdates.html")
         Catch ex As WebException
@@ -1262,15 +1262,15 @@ MAIN_EXITER:
         End Try
         ' The text after the first ':' up to '<' is the version shown to the user; a number
         ' further on is compared to versione. Only a larger number shows vettlang(6).
-        flitto = SN.IndexOf(":") + 1
-        SN = SN.Remove(0, flitto)
-        flitto = SN.IndexOf("<")
-        realversion = SN.Substring(0, flitto)
-        SN = SN.Remove(0, flitto + 4)
-        flitto = SN.IndexOf("<")
+        pos = SN.IndexOf(":") + 1
+        SN = SN.Remove(0, pos)
+        pos = SN.IndexOf("<")
+        realversion = SN.Substring(0, pos)
+        SN = SN.Remove(0, pos + 4)
+        pos = SN.IndexOf("<")
         ' The number is converted to Byte, so it must be an integer from 0 to 255; other text
         ' throws.
-        Dim iversion As Byte = SN.Remove(flitto)
+        Dim iversion As Byte = SN.Remove(pos)
 
         If iversion > versione Then
             MsgBox(vettlang(6) & realversion, MsgBoxStyle.Information)

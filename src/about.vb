@@ -11,21 +11,21 @@ Public Class about
         Dim Pag As String = ""
         Dim stRisposta As Stream
         Dim strRisposta As StreamReader
-        Dim ResponseStream As WebResponse = Nothing
+        Dim Risposta As WebResponse = Nothing
         stRisposta = Nothing
         wrDATI = HttpWebRequest.Create(INDIRIZZO)
         wrDATI.Timeout = 30000
         wrDATI.UserAgent = "UserAgent"
-        ResponseStream = wrDATI.GetResponse
+        Risposta = wrDATI.GetResponse
         Try
-            stRisposta = ResponseStream.GetResponseStream
+            stRisposta = Risposta.GetResponseStream
             ' Page text is always decoded as UTF-8, whatever charset the server declares.
             strRisposta = New StreamReader(stRisposta, System.Text.Encoding.UTF8)
             Pag = strRisposta.ReadToEnd()
             stRisposta.Close()
             wrDATI.GetResponse.Close()
         Finally
-            ResponseStream.Close()
+            Risposta.Close()
         End Try
         wrDATI = Nothing
         Return Pag
