@@ -537,8 +537,8 @@ Module Modulo
                 StringHTML = RiceviPagina(URL)
                 ' When a marker is missing, IndexOf returns -1. With an added offset this cuts the
                 ' wrong prefix without error; without an offset, Remove(0, -1) throws
-                ' ArgumentOutOfRangeException. Exceptions here and from RiceviPagina are not
-                ' caught in this method.
+                ' ArgumentOutOfRangeException. Exceptions here and from RiceviPagina are shown
+                ' by the Catch at the end of this method.
                 chk = StringHTML.IndexOf("chapterno") + 13
                 StringHTML = StringHTML.Remove(0, chk)
                 chk1 = StringHTML.IndexOf(";")
