@@ -336,7 +336,7 @@ Module Modulo
                 ' With all five slots busy, only the chapter address is queued, not its page list.
                 ' SMISTAMENTOCODA later sends it through EXTRACTDOWNLOAD again, so its pages are
                 ' scraped anew.
-                Home.Quequecontrol1.ListQueue.Items.Add(URL) 'funziona per test
+                Home.Quequecontrol1.ListQueue.Items.Add(URL)
         End Select
     End Sub
 
@@ -533,7 +533,7 @@ Module Modulo
 
         '# ###### INIZIO DEL DATA MINING DEI DATI STATICI ------^-------
         Select Case True
-            Case URL.Contains("http://www.mangareader.net") 'OK
+            Case URL.Contains("http://www.mangareader.net")
                 StringHTML = RiceviPagina(URL)
                 ' When a marker is missing, IndexOf returns -1. With an added offset this cuts the
                 ' wrong prefix without error; without an offset, Remove(0, -1) throws
@@ -627,7 +627,7 @@ Module Modulo
 
                     Next i
                 End If
-            Case URL.Contains("http://mangafox.me") 'OK
+            Case URL.Contains("http://mangafox.me")
                 StringHTML = RiceviPagina(URL)
                 chk = StringHTML.IndexOf("og:description") + 13
                 StringHTML = StringHTML.Remove(0, chk)
@@ -670,7 +670,7 @@ Module Modulo
                 Next
 
 
-            Case URL.Contains("http://submanga.com/") 'OK
+            Case URL.Contains("http://submanga.com/")
                 'inizializza 
                 StringHTML = RiceviPagina(URL)
 
@@ -716,7 +716,7 @@ Module Modulo
                     vettUrls(i) = ignore 'aggregato all'array
                 Next 'loop page manga finito
                 'PASSAGGIO FINALE DELL'ARRAY VERSO IL SERVER DOWNLOADER
-            Case URL.Contains("http://www.mangahere.com") 'OK
+            Case URL.Contains("http://www.mangahere.com")
                 StringHTML = RiceviPagina(URL)
 
                 chk = StringHTML.IndexOf("<h1>") + 8
@@ -756,7 +756,7 @@ Module Modulo
                     End If
                 Next
 
-            Case URL.Contains("http://www.mangaeden.com") 'OK
+            Case URL.Contains("http://www.mangaeden.com")
                 StringHTML = RiceviPagina(URL)
                 chk = StringHTML.IndexOf("<title>") + 7
                 StringHTML = StringHTML.Remove(0, chk)
@@ -782,7 +782,6 @@ Module Modulo
                 StringHTML = StringHTML.Remove(0, chk)
                 chk1 = StringHTML.IndexOf("<")
                 maxpagine = LIMITAPAGINE(CInt(StringHTML.Substring(0, chk1)))
-                'QUESTO PRIMO CASO SEMBRA FUNZIONARE
                 ignore = URL.Remove(URL.Length - 1)
                 chk1 = ignore.LastIndexOf("/") + 1
                 subignore = ignore.Substring(0, chk1)
@@ -809,7 +808,7 @@ Module Modulo
                 Next
 
 
-            Case URL.Contains("http://manga4.com") 'OK
+            Case URL.Contains("http://manga4.com")
                 StringHTML = RiceviPagina(URL)
                 chk = StringHTML.IndexOf("<title>Manga4 - ") + 16
                 StringHTML = StringHTML.Remove(0, chk)
@@ -843,9 +842,9 @@ Module Modulo
                         ignore = StringHTML.Substring(0, chk1)
                         vettUrls(i + 1) = ignore
                     End If
-                Next 'FUNZIONANTE
+                Next
 
-            Case URL.Contains("http://mangahead.com")    'non tira fuori il next url OK SPERIMENT I
+            Case URL.Contains("http://mangahead.com") 'non tira fuori il next url
                 'eccezione carattere
                 StringHTML = RiceviPagina(URL)
 
@@ -1005,7 +1004,7 @@ EXIT_LOOPER:
                     vettUrls(i) = ignore & LASTPAGE.PadLeft(3, "0"c)
                     vettUrls(i) = vettUrls(i) & nomefile
                 Next
-            Case URL.Contains("http://www.perveden.com") 'implementare caricamento 1 volta per ora solo reading layout
+            Case URL.Contains("http://www.perveden.com")
                 StringHTML = RiceviPagina(URL)
                 chk = StringHTML.IndexOf("description")
                 StringHTML = StringHTML.Remove(0, chk)
